@@ -560,4 +560,31 @@ Namespace Activation
         End Property
     End Class
     
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub CheckProductKeyCompletedEventHandler(ByVal sender As Object, ByVal e As CheckProductKeyCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub ConnectionCheckCompletedEventHandler(ByVal sender As Object, ByVal e As ConnectionCheckCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub IncrementCompletedEventHandler(ByVal sender As Object, ByVal e As IncrementCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub DecrementCompletedEventHandler(ByVal sender As Object, ByVal e As DecrementCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub NeedsUpdateCompletedEventHandler(ByVal sender As Object, ByVal e As NeedsUpdateCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetMonthCompletedEventHandler(ByVal sender As Object, ByVal e As GetMonthCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetDayCompletedEventHandler(ByVal sender As Object, ByVal e As GetDayCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetYearCompletedEventHandler(ByVal sender As Object, ByVal e As GetYearCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub TrialStartedCompletedEventHandler(ByVal sender As Object, ByVal e As TrialStartedCompletedEventArgs)
+    
 End Namespace

@@ -1,0 +1,5 @@
+' PLACEHOLDER (to be replaced)
+Partial Module ShowAutoText
+    Sub HideAutoText()
+    End Sub
+End Module

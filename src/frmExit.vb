@@ -1,0 +1,5 @@
+' PLACEHOLDER (to be replaced)
+Public Class frmExit
+    Inherits Form
+    Friend lblMessage As New Label
+End Class
