@@ -1,0 +1,62 @@
+''' <summary>
+''' Closes each message box that the code under test shows and keeps its text. Create it on the
+''' thread that will show the boxes: its timer ticks inside their modal loop.
+''' </summary>
+Friend Class MessageBoxCatcher
+    Implements IDisposable
+
+    Public ReadOnly Texts As New List(Of String)
+    ''' <summary>The answer given to Yes/No boxes.</summary>
+    Public Answer As DialogResult = DialogResult.Yes
+    Private WithEvents Ticker As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        Ticker.Start()
+    End Sub
+
+    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+        For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If box.GetType().Name = "MessageBoxForm" AndAlso box.Visible Then
+                Texts.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)))
+                box.DialogResult = Answer
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ticker.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+''' Writes .atml list files into a folder of the test's own, deleted on Dispose.
+''' </summary>
+Friend Class ListFolder
+    Implements IDisposable
+
+    Public ReadOnly Path As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+
+    Public Sub New()
+        Directory.CreateDirectory(Path)
+    End Sub
+
+    ''' <summary>Writes rows of code, text and group to a list file and returns its path.</summary>
+    Public Function WriteList(ByVal Name As String, ByVal ParamArray Rows As String()()) As String
+        Dim File As String = IO.Path.Combine(Path, Name)
+        Dim Xml As New Text.StringBuilder("<?xml version=""1.0""?>" & vbCrLf & "<AutoTextMe_List>" & vbCrLf)
+        For Each Row In Rows
+            Xml.Append(vbTab & "<AutoText>" & vbCrLf)
+            Xml.Append(vbTab & vbTab & "<Code>" & Security.SecurityElement.Escape(Row(0)) & "</Code>" & vbCrLf)
+            Xml.Append(vbTab & vbTab & "<Code_Text>" & Security.SecurityElement.Escape(Row(1)) & "</Code_Text>" & vbCrLf)
+            Xml.Append(vbTab & vbTab & "<Code_Group>" & Security.SecurityElement.Escape(If(Row.Length > 2, Row(2), "")) & "</Code_Group>" & vbCrLf)
+            Xml.Append(vbTab & "</AutoText>" & vbCrLf)
+        Next
+        Xml.Append("</AutoTextMe_List>" & vbCrLf)
+        IO.File.WriteAllText(File, Xml.ToString())
+        Return File
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Path, True)
+    End Sub
+End Class
