@@ -113,6 +113,7 @@ Module CommonFunctions
             Application.DoEvents()
             If ExitThread = True Then
                 ExitThread = False
+                frmLoading.Close() 'Mono keeps the window after its thread ends
                 Exit Sub
             End If
         End While

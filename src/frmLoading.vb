@@ -1,5 +1,6 @@
-' PLACEHOLDER (to be replaced)
+''' <summary>
+''' Shown by CommonFunctions.ShowLoading on its own thread while the lists load.
+''' </summary>
 Public Class frmLoading
-    Inherits Form
-    Friend lblMessage As New Label
+
 End Class
