@@ -4,7 +4,7 @@ Imports System.Reflection
 ''' Jobs 8 and 13: frmNewEdit changes frmEditList's grid and file; the wizard's Finish stores the
 ''' private list.
 ''' </summary>
-Public Class FormsTests
+Public Class NewEditAndWizardTests
 
     ''' <summary>The program's default form instances and settings, as its own code sees them.</summary>
     Private ReadOnly Forms As Global.AutoTextMe.My.MyProject.MyForms = Global.AutoTextMe.My.MyProject.Forms
