@@ -58,7 +58,6 @@ Public Class Launcher
         Dim Ticker As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler Ticker.Tick, AddressOf Ticker_Tick
         Ticker.Start()
-        StandIn_SetPaste(Paste)
         AppDomain.CurrentDomain.ExecuteAssembly(Program)
     End Sub
 
@@ -73,22 +72,32 @@ Public Class Launcher
         If LineEnd >= Done Then
             Dim Lines As String = Typed.Substring(Done, LineEnd - Done).Replace(vbCr, "").Replace(vbLf, "")
             Done = LineEnd + 1
-            For Each Key As Match In Regex.Matches(Lines, "\{([A-Z]+)\}|.")
-                If Names.ContainsKey(Key.Groups(1).Value) Then
-                    StandIn_Press(Names(Key.Groups(1).Value))
-                Else
-                    For Each c As Char In Key.Value
-                        StandIn_Type(AscW(c))
-                    Next
-                End If
-            Next
+            TypeKeys(Lines)
         End If
-        Dim Text As String = Marshal.PtrToStringUni(StandIn_Text())
+        Dim Text As String = ForegroundText()
         If Text <> Written Then
             File.WriteAllText(TextFile, Text)
             Written = Text
         End If
         sender.Start()
     End Sub
+
+    ''' <summary>Types keys written as in the keys file, down and up, through the hook if one is set.</summary>
+    Public Shared Sub TypeKeys(ByVal Keys As String)
+        StandIn_SetPaste(Paste)
+        For Each Key As Match In Regex.Matches(Keys, "\{([A-Z]+)\}|.")
+            If Names.ContainsKey(Key.Groups(1).Value) Then
+                StandIn_Press(Names(Key.Groups(1).Value))
+            Else
+                For Each c As Char In Key.Value
+                    StandIn_Type(AscW(c))
+                Next
+            End If
+        Next
+    End Sub
+
+    Public Shared Function ForegroundText() As String
+        Return Marshal.PtrToStringUni(StandIn_Text())
+    End Function
 
 End Class
