@@ -1,3 +1,5 @@
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Closes each message box that the code under test shows and keeps its text. Create it on the
 ''' thread that will show the boxes: its timer ticks inside their modal loop.
