@@ -123,14 +123,13 @@ Module AutoTextList
                 Dim NewList As String = My.Settings.PrivateAutoTextMeLocation
                 NewList = NewList.Remove(NewList.LastIndexOf(".")) & ".atml"
 
-                ' The setting is repointed and saved only when both reading the old list and
-                ' writing the new file succeed.
+                ' The setting is repointed and saved, and the old list deleted, only when both
+                ' reading the old list and writing the new file succeed.
                 If OldListToNewList(OldList, NewList) = True Then
                     My.Settings.PrivateAutoTextMeLocation = NewList
                     My.Settings.Save()
+                    Kill(OldList)
                 End If
-
-                Kill(OldList)
             End If
         Catch
             'No need for an error message.  Assume that user will locate their list if missing.
@@ -150,9 +149,8 @@ Module AutoTextList
                 If OldListToNewList(OldList, NewList) = True Then
                     My.Settings.SharedAutoTextMeLocation = NewList
                     My.Settings.Save()
+                    Kill(OldList)
                 End If
-
-                Kill(OldList)
             End If
         Catch
             'No need for an error message.  Assume that user will locate their list if missing.

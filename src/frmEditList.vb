@@ -235,16 +235,23 @@ Public Class frmEditList
                 'Abort sub
 
             Case Else
+                Dim Imported As Boolean = False
                 If Clipboard.ContainsText = True Then
 
                     Dim AllText As String = Clipboard.GetText
-                    Dim myArray As String() = AllText.Split(vbTab)
-
-                    For Each items In myArray
-                        Debug.WriteLine("--------------------------------")
-                        Debug.WriteLine(items)
+                    ' Excel ends each copied row with a line break and separates its cells with
+                    ' tabs. A row needs a code and a text; a third cell is its group.
+                    For Each items In AllText.Split(vbCrLf.ToCharArray)
+                        Dim myArray As String() = items.Split(vbTab)
+                        If myArray.Length > 1 AndAlso myArray(0) <> "" AndAlso myArray(1) <> "" Then
+                            CreateRow(myArray(0), myArray(1), If(myArray.Length > 2, myArray(2), ""))
+                            Imported = True
+                        End If
                     Next
 
+                End If
+                If Imported Then
+                    UpdateAutoTextMeList()
                 Else
                     MsgBox("Invalid clipboard format.  ", MsgBoxStyle.Critical, "Error")
                 End If

@@ -15,6 +15,7 @@ Public Class frmPreferences
     Private SharedGroupLocation As Point
 
     Private Sub frmPreferences_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        SharedGroupLocation = grpSharedAutoTextMe.Location
         LoadSettings()
     End Sub
     ''' <summary>
@@ -127,7 +128,7 @@ Public Class frmPreferences
                 My.Settings.CaseSensitive = False
                 My.Settings.AutoTextTip = True
 
-                My.Settings.DoubleClickAction = "Enabled/Disable"
+                My.Settings.DoubleClickAction = "Enable/Disable"
 
                 My.Settings.SlideFade = "Left"
 
