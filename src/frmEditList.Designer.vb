@@ -219,7 +219,6 @@ Partial Class frmEditList
         Me.cmdImport.TabIndex = 5
         Me.cmdImport.Text = "Import"
         Me.cmdImport.UseVisualStyleBackColor = True
-        Me.cmdImport.Visible = False
         '
         'frmEditList
         '

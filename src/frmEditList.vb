@@ -177,6 +177,8 @@ Public Class frmEditList
     End Function
 
     Private Sub DataGridView_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridView.ColumnWidthChanged
+        ' Mono sizes the Code column as the designer adds it, before the Text column exists.
+        If DataGridView.Columns.Count < 2 Then Exit Sub
         grpCode.Left = DataGridView.Left + 6
         ' The group boxes act as column headers, inset by 6 on each side. For example, a Code
         ' column 200 wide gives grpCode a width of 188 at DataGridView.Left + 6.
