@@ -3,10 +3,6 @@ Imports System.Reflection
 Imports Microsoft.Win32
 Imports App = AutoTextMe.My
 
-' Mono's Windows Forms crashes when two threads make forms or message boxes at once, and the
-' tests share My.Settings' file, so the test classes run one after another.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Job 8: the Edit list window saves the grid to the list file, refuses a save while the list is
 ''' locked or changed since it was loaded, and imports Excel cells from the clipboard.

@@ -1,3 +1,5 @@
+' Mono's Windows Forms crashes when two threads make forms or message boxes at once, and the
+' tests share My.Settings' file, so the test classes run one after another.
 <Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
