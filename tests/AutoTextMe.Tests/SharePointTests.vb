@@ -1,0 +1,77 @@
+''' <summary>
+''' Job 10: the shared list read from SharePoint through the Lists web service (the stand-in).
+''' </summary>
+Public Class SharePointTests
+
+    <Fact>
+    Public Sub SharePointRowsAreMergedAfterPrivateRowsAsLines()
+        Using Folder As New ListFolder, Site As New SharePointStandIn(Folder, "sig" & vbTab & "<p>Dear Ann,</p><p>Tom &amp; Bob</p>",
+                                                                      "addr" & vbTab & "<div>1 Main Street<br>Springfield</div>", "todo" & vbTab & "<ul><li>one</li><li>two</li></ul>"),
+              Boxes As New MessageBoxCatcher
+            Assert.True(Site.Load(False, New Net.NetworkCredential("ann", "secret", "TEAM"), Folder.WriteList("private.atml", {"brb", "be right back", "Chat"})))
+
+            Dim List As String(,) = AutoTextList.GetTheAutoTextList()
+            Assert.Equal(4, List.GetLength(0))
+            Assert.Equal({"brb", "be right back", "Chat"}, {List(0, 0), List(0, 1), List(0, 2)})
+            Assert.Equal({"sig", "Dear Ann," & vbCrLf & "Tom & Bob", ""}, {List(1, 0), List(1, 1), List(1, 2)})
+            Assert.Equal({"addr", "1 Main Street" & vbCrLf & "Springfield"}, {List(2, 0), List(2, 1)})
+            Assert.Equal({"todo", "one" & vbCrLf & "two"}, {List(3, 0), List(3, 1)})
+            Assert.Empty(Boxes.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WrongOrDefaultCredentialsAreRefused()
+        Using Folder As New ListFolder, Site As New SharePointStandIn(Folder, "sig" & vbTab & "<p>Kind regards</p>"), Boxes As New MessageBoxCatcher
+            Assert.False(Site.Load(False, New Net.NetworkCredential("ann", "wrong", "TEAM"), Nothing))
+            Assert.False(Site.Load(True, New Net.NetworkCredential("ann", "secret", "TEAM"), Nothing))
+            Assert.Equal(Enumerable.Repeat("An error occured while loading your AutoTextMe SharePoint list.  ", 2), Boxes.Texts)
+        End Using
+    End Sub
+End Class
+
+''' <summary>
+''' Runs the SharePoint stand-in on a free port with the given data rows and the user TEAM\ann
+''' (password secret); killed on Dispose.
+''' </summary>
+Friend Class SharePointStandIn
+    Implements IDisposable
+
+    Public ReadOnly Url As String
+    Private ReadOnly Server As Process
+
+    Public Sub New(ByVal Folder As ListFolder, ByVal ParamArray Rows As String())
+        Dim Repo As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not Directory.Exists(Path.Combine(Repo, "stubs"))
+            Repo = Path.GetDirectoryName(Repo.TrimEnd(Path.DirectorySeparatorChar))
+        End While
+        Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Free.Start()
+        Dim Port As Integer = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
+        Free.Stop()
+        Dim DataFile As String = Path.Combine(Folder.Path, "rows.txt")
+        File.WriteAllLines(DataFile, Rows)
+        Server = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} /sites/team ""{2}"" ""TEAM\ann"" secret", Path.Combine(Repo, "stubs", "SharePointServer", "bin", "SharePointServer.exe"), Port, DataFile)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Server.StandardOutput.ReadLine()
+        Url = "http://127.0.0.1:" & Port & "/sites/team"
+    End Sub
+
+    ''' <summary>Loads the private list (if any) and the SharePoint list with the given credential settings, then restores them.</summary>
+    Public Function Load(ByVal DefaultCredentials As Boolean, ByVal Credentials As Net.NetworkCredential, ByVal PrivateList As String) As Boolean
+        Dim Settings = Global.AutoTextMe.My.MySettings.Default
+        Dim OldDefault As Boolean = Settings.DefaultCredentials, OldCustom As Net.NetworkCredential = Settings.CustomSharepointCredentials
+        Settings.DefaultCredentials = DefaultCredentials
+        Settings.CustomSharepointCredentials = Credentials
+        Try
+            Return AutoTextList.BuildAutoTextList(PrivateList IsNot Nothing, PrivateList, True, False, "", True, Url, False)
+        Finally
+            Settings.DefaultCredentials = OldDefault
+            Settings.CustomSharepointCredentials = OldCustom
+        End Try
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Server.Kill()
+        Server.WaitForExit()
+    End Sub
+End Class
