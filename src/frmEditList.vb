@@ -177,6 +177,8 @@ Public Class frmEditList
     End Function
 
     Private Sub DataGridView_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridView.ColumnWidthChanged
+        ' Mono sizes the Code column as the designer adds it, before the Text column exists.
+        If DataGridView.Columns.Count < 2 Then Exit Sub
         grpCode.Left = DataGridView.Left + 6
         ' The group boxes act as column headers, inset by 6 on each side. For example, a Code
         ' column 200 wide gives grpCode a width of 188 at DataGridView.Left + 6.
@@ -235,16 +237,23 @@ Public Class frmEditList
                 'Abort sub
 
             Case Else
+                Dim Imported As Boolean = False
                 If Clipboard.ContainsText = True Then
 
                     Dim AllText As String = Clipboard.GetText
-                    Dim myArray As String() = AllText.Split(vbTab)
-
-                    For Each items In myArray
-                        Debug.WriteLine("--------------------------------")
-                        Debug.WriteLine(items)
+                    ' Excel ends each copied row with a line break and separates its cells with
+                    ' tabs. A row needs a code and a text; a third cell is its group.
+                    For Each items In AllText.Split(vbCrLf.ToCharArray)
+                        Dim myArray As String() = items.Split(vbTab)
+                        If myArray.Length > 1 AndAlso myArray(0) <> "" AndAlso myArray(1) <> "" Then
+                            CreateRow(myArray(0), myArray(1), If(myArray.Length > 2, myArray(2), ""))
+                            Imported = True
+                        End If
                     Next
 
+                End If
+                If Imported Then
+                    UpdateAutoTextMeList()
                 Else
                     MsgBox("Invalid clipboard format.  ", MsgBoxStyle.Critical, "Error")
                 End If

@@ -1,3 +1,7 @@
+' Mono's Windows Forms crashes when two threads make forms or message boxes at once, and the
+' tests share My.Settings' file, so the test classes run one after another.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Closes each message box that the code under test shows and keeps its text. Create it on the
 ''' thread that will show the boxes: its timer ticks inside their modal loop.
