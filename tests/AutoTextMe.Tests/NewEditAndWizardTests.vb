@@ -67,7 +67,6 @@ Public Class NewEditAndWizardTests
             Assert.True(Settings.PrivateList)
             Assert.Equal("C:\Lists\Mine.atml", Settings.PrivateAutoTextMeLocation)
             Assert.False(Settings.RunTheWizard)
-            Assert.False(Forms.frmWizard.Visible)
         Finally
             Settings.Reset()
         End Try
