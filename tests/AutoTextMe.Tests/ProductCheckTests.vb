@@ -83,16 +83,8 @@ Friend Class LicenceStandIn
     Private ReadOnly OldUrl As String = Global.AutoTextMe.My.MySettings.Default.AutoTextMe_Activation_services
 
     Public Sub New()
-        Dim Repo = AppDomain.CurrentDomain.BaseDirectory
-        While Not Directory.Exists(Path.Combine(Repo, "stubs"))
-            Repo = Path.GetDirectoryName(Repo.TrimEnd(Path.DirectorySeparatorChar))
-        End While
-        Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Free.Start()
-        Dim Port = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
-        Free.Stop()
-        Server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Repo, "stubs", "LicenceServer", "bin", "LicenceServer.exe") & """ " & Port & " 1.0") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Server.StandardOutput.ReadLine()
+        Dim Port As Integer
+        Server = StandIns.StartServer("LicenceServer", Port, "1.0")
         Global.AutoTextMe.My.MySettings.Default("AutoTextMe_Activation_services") = "http://127.0.0.1:" & Port & "/services.asmx"
     End Sub
 

@@ -41,18 +41,10 @@ Friend Class SharePointStandIn
     Private ReadOnly Server As Process
 
     Public Sub New(ByVal Folder As ListFolder, ByVal ParamArray Rows As String())
-        Dim Repo As String = AppDomain.CurrentDomain.BaseDirectory
-        While Not Directory.Exists(Path.Combine(Repo, "stubs"))
-            Repo = Path.GetDirectoryName(Repo.TrimEnd(Path.DirectorySeparatorChar))
-        End While
-        Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Free.Start()
-        Dim Port As Integer = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
-        Free.Stop()
         Dim DataFile As String = Path.Combine(Folder.Path, "rows.txt")
         File.WriteAllLines(DataFile, Rows)
-        Server = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} /sites/team ""{2}"" ""TEAM\ann"" secret", Path.Combine(Repo, "stubs", "SharePointServer", "bin", "SharePointServer.exe"), Port, DataFile)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Server.StandardOutput.ReadLine()
+        Dim Port As Integer
+        Server = StandIns.StartServer("SharePointServer", Port, String.Format("/sites/team ""{0}"" ""TEAM\ann"" secret", DataFile))
         Url = "http://127.0.0.1:" & Port & "/sites/team"
     End Sub
 

@@ -64,3 +64,23 @@ Friend Class ListFolder
         Directory.Delete(Path, True)
     End Sub
 End Class
+
+''' <summary>
+''' Starts a server stand-in of stubs/ (built there by stubs/build) with mono on a free 127.0.0.1
+''' port, which goes first on its command line, and waits for the line it prints once listening.
+''' </summary>
+Friend Module StandIns
+    Function StartServer(ByVal Name As String, ByRef Port As Integer, ByVal Args As String) As Process
+        Dim Repo As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not Directory.Exists(Path.Combine(Repo, "stubs"))
+            Repo = Path.GetDirectoryName(Repo.TrimEnd(Path.DirectorySeparatorChar))
+        End While
+        Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Free.Start()
+        Port = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
+        Free.Stop()
+        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Repo, "stubs", Name, "bin", Name & ".exe") & """ " & Port & " " & Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Server.StandardOutput.ReadLine()
+        Return Server
+    End Function
+End Module
