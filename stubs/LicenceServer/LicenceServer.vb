@@ -58,8 +58,7 @@ Module LicenceServer
                 Console.WriteLine("Trial started: " & TrialProducts.Last())
                 Return "True"
             Case "NeedsUpdate"
-                ' Build metadata after "+" (as in "2.3.0+commit") is no part of the version compared.
-                Return If(New Version(CStr(Operation.Element(Ns + "Version")).Split("+"c)(0)) < NewestVersion, "Yes", "No")
+                Return If(New Version(CStr(Operation.Element(Ns + "Version"))) < NewestVersion, "Yes", "No")
         End Select
         Return Nothing
     End Function
