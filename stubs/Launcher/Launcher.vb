@@ -6,6 +6,8 @@
 ' Usage: mono Launcher.exe <AutoTextMe.exe> <keys file> <text file>
 ' Keys file: lines of characters, typed as they are (the line ends are no keys), and key names in
 ' braces: {ENTER} {SPACE} {BACKSPACE} {UP} {DOWN} {LEFT} {RIGHT} {TAB} {ESC} {CAPSLOCK}.
+' It also stands in for Windows' shell where Mono's fails: a web address or document given to
+' Process.Start opens through xdg-open (see OpenThroughXdgOpen).
 Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.InteropServices
@@ -45,6 +47,7 @@ Public Class Launcher
         KeysFile = Args(1)
         TextFile = Args(2)
         File.WriteAllText(TextFile, "")
+        OpenThroughXdgOpen()
         Dim UI As New Thread(AddressOf RunProgram)
         UI.SetApartmentState(ApartmentState.STA)
         UI.Start()
@@ -81,6 +84,23 @@ Public Class Launcher
         End If
         sender.Start()
     End Sub
+
+    ''' <summary>
+    ''' Mono's shell execute (Process.Start of a web address or a document) runs the file as a
+    ''' program, and when it is none, looks for xdg-open but gives up before running it (Mono 6.8).
+    ''' This runs xdg-open there instead, as Windows' shell opens the file without waiting for it.
+    ''' </summary>
+    Public Shared Sub OpenThroughXdgOpen()
+        Dim ShellExecute As MethodInfo = GetType(Process).GetMethod("StartWithShellExecuteEx", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Call New HarmonyLib.Harmony("Launcher").Patch(ShellExecute, finalizer:=New HarmonyLib.HarmonyMethod(GetType(Launcher), "XdgOpen"))
+    End Sub
+
+    Private Shared Function XdgOpen(ByVal startInfo As ProcessStartInfo, ByVal __exception As Exception, ByRef __result As Boolean) As Exception
+        If Not TypeOf __exception Is System.ComponentModel.Win32Exception Then Return __exception
+        Process.Start(New ProcessStartInfo("xdg-open", """" & startInfo.FileName & """") With {.UseShellExecute = False})
+        __result = True
+        Return Nothing
+    End Function
 
     ''' <summary>Types keys written as in the keys file, down and up, through the hook if one is set.</summary>
     Public Shared Sub TypeKeys(ByVal Keys As String)

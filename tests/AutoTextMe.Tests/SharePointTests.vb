@@ -28,6 +28,40 @@ Public Class SharePointTests
             Assert.Equal(Enumerable.Repeat("An error occured while loading your AutoTextMe SharePoint list.  ", 2), Boxes.Texts)
         End Using
     End Sub
+
+    ''' <summary>Both open the list page through the shell, which the launcher hands to xdg-open (here a script that notes it).</summary>
+    <Fact>
+    Public Sub GoToListAndTrayEditSharedListOpenTheListPageThroughXdgOpen()
+        Using Folder As New ListFolder, Run As New RunKeyKept
+            Dim Opened As String = Path.Combine(Folder.Path, "opened.txt")
+            File.WriteAllText(Path.Combine(Folder.Path, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & Opened & """" & vbLf)
+            Process.Start("chmod", "+x """ & Path.Combine(Folder.Path, "xdg-open") & """").WaitForExit()
+            Dim OldPath As String = Environment.GetEnvironmentVariable("PATH")
+            Environment.SetEnvironmentVariable("PATH", Folder.Path & ":" & OldPath)
+            Launcher.Launcher.OpenThroughXdgOpen()
+            Try
+                Dim Form = AutoTextMe.My.MyProject.Forms.frmPreferences
+                Form.Show()
+                Form.TabControl1.SelectedTab = Form.TabPage1
+                Form.chkShared.Checked = True
+                Form.radSharepoint.Checked = True
+                Form.txtSharedSharepoint.Text = "http://127.0.0.1:1/sites/team"
+                Form.cmdSharedSharepointList.PerformClick()
+                Form.Close()
+                AutoTextMe.My.MySettings.Default.SharedSharepoint = True
+                AutoTextMe.My.MySettings.Default.SharedSharepointLocation = "http://127.0.0.1:1/sites/other"
+                AutoTextMe.My.MyProject.Forms.frmMain.SharedListToolStripMenuItem.PerformClick()
+                Dim Deadline As Date = Now.AddSeconds(10)
+                While (Not File.Exists(Opened) OrElse File.ReadAllLines(Opened).Length < 2) AndAlso Now < Deadline
+                    Threading.Thread.Sleep(50)
+                End While
+                Assert.Equal({"http://127.0.0.1:1/sites/other/Lists/AutoTextMe/AllItems.aspx", "http://127.0.0.1:1/sites/team/Lists/AutoTextMe/AllItems.aspx"}, File.ReadAllLines(Opened).OrderBy(Function(Line) Line))
+            Finally
+                Environment.SetEnvironmentVariable("PATH", OldPath)
+                AutoTextMe.My.MySettings.Default.Reset()
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
