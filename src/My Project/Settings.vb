@@ -15,5 +15,15 @@ Namespace My
             Next
         End Sub
 
+        ''' <summary>
+        ''' CustomSharepointCredentials is stored as XML with an empty SecurePassword after its Password;
+        ''' reading it back sets SecurePassword last, which clears the password, so it is set again
+        ''' from the stored Password.
+        ''' </summary>
+        Private Sub MySettings_SettingsLoaded(ByVal sender As Object, ByVal e As System.Configuration.SettingsLoadedEventArgs) Handles MyBase.SettingsLoaded
+            Dim Stored As String = TryCast(Me.PropertyValues("CustomSharepointCredentials").SerializedValue, String)
+            If Me.CustomSharepointCredentials IsNot Nothing Then Me.CustomSharepointCredentials.Password = XElement.Parse(Stored).<Password>.Value
+        End Sub
+
     End Class
 End Namespace

@@ -29,6 +29,26 @@ Public Class SharePointTests
         End Using
     End Sub
 
+    ''' <summary>Job 11: the next start (a reload of the settings) reads back the credentials that OK stored.</summary>
+    <Fact>
+    Public Sub CredentialsOkStoresCustomCredentialsThatReadBackAfterAReload()
+        Dim Form = AutoTextMe.My.MyProject.Forms.frmCredentials
+        Form.Show()
+        Form.chkDefaultCreds.Checked = False
+        Form.txtDomain.Text = "TEAM"
+        Form.txtUsername.Text = "ann"
+        Form.txtPassword.Text = "secret"
+        Form.cmdOK.PerformClick()
+        Try
+            AutoTextMe.My.MySettings.Default.Reload()
+            Dim Stored As Net.NetworkCredential = AutoTextMe.My.MySettings.Default.CustomSharepointCredentials
+            Assert.Equal({"TEAM", "ann", "secret"}, {Stored.Domain, Stored.UserName, Stored.Password})
+            Assert.False(AutoTextMe.My.MySettings.Default.DefaultCredentials)
+        Finally
+            AutoTextMe.My.MySettings.Default.Reset()
+        End Try
+    End Sub
+
     ''' <summary>Both open the list page through the shell, which the launcher hands to xdg-open (here a script that notes it).</summary>
     <Fact>
     Public Sub GoToListAndTrayEditSharedListOpenTheListPageThroughXdgOpen()
