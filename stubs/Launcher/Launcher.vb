@@ -23,6 +23,7 @@ Public Class Launcher
     Private Declare Sub StandIn_SetPaste Lib "user32" (ByVal fn As PasteProc)
     Private Declare Sub StandIn_Paste Lib "user32" (<MarshalAs(UnmanagedType.LPWStr)> ByVal text As String)
     Private Declare Function StandIn_Text Lib "user32" () As IntPtr
+    Private Declare Function mono_runtime_set_main_args Lib "__Internal" (ByVal argc As Integer, ByVal argv As String()) As Integer
 
     Private Shared ReadOnly Names As New Dictionary(Of String, Integer) From {{"ENTER", &HD}, {"SPACE", &H20}, {"BACKSPACE", &H8}, {"UP", &H26}, {"DOWN", &H28}, {"LEFT", &H25}, {"RIGHT", &H27}, {"TAB", &H9}, {"ESC", &H1B}, {"CAPSLOCK", &H14}}
     ''' <summary>Ctrl+V in the foreground window pastes the clipboard's text.</summary>
@@ -47,6 +48,7 @@ Public Class Launcher
         KeysFile = Args(1)
         TextFile = Args(2)
         File.WriteAllText(TextFile, "")
+        CommandLine(Program)
         OpenThroughXdgOpen()
         Dim UI As New Thread(AddressOf RunProgram)
         UI.SetApartmentState(ApartmentState.STA)
@@ -86,9 +88,18 @@ Public Class Launcher
     End Sub
 
     ''' <summary>
+    ''' Makes these the process's command line, as Windows starts a program with its own file
+    ''' first; Mono takes Application.ExecutablePath and StartupPath from it.
+    ''' </summary>
+    Public Shared Sub CommandLine(ByVal ParamArray Args As String())
+        mono_runtime_set_main_args(Args.Length, Args)
+    End Sub
+
+    ''' <summary>
     ''' Mono's shell execute (Process.Start of a web address or a document) runs the file as a
     ''' program, and when it is none, looks for xdg-open but gives up before running it (Mono 6.8).
     ''' This runs xdg-open there instead, as Windows' shell opens the file without waiting for it.
+    ''' A file's backslash path, which Mono reads with MONO_IOMAP, goes to xdg-open with slashes.
     ''' </summary>
     Public Shared Sub OpenThroughXdgOpen()
         Dim ShellExecute As MethodInfo = GetType(Process).GetMethod("StartWithShellExecuteEx", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -97,7 +108,8 @@ Public Class Launcher
 
     Private Shared Function XdgOpen(ByVal startInfo As ProcessStartInfo, ByVal __exception As Exception, ByRef __result As Boolean) As Exception
         If Not TypeOf __exception Is System.ComponentModel.Win32Exception Then Return __exception
-        Process.Start(New ProcessStartInfo("xdg-open", """" & startInfo.FileName & """") With {.UseShellExecute = False})
+        Dim Target As String = If(File.Exists(startInfo.FileName), startInfo.FileName.Replace("\", "/"), startInfo.FileName)
+        Process.Start(New ProcessStartInfo("xdg-open", """" & Target & """") With {.UseShellExecute = False})
         __result = True
         Return Nothing
     End Function

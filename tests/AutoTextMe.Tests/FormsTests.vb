@@ -147,7 +147,7 @@ End Class
 
 ''' <summary>
 ''' Job 12: the tray icon's Enable/Disable item and double click switch the program off and on,
-''' and its menu enables the Edit List items by the settings.
+''' its menu enables the Edit List items by the settings, and Help Topics opens the help file.
 ''' </summary>
 Public Class TrayIconTests
 
@@ -177,6 +177,22 @@ Public Class TrayIconTests
         Member(Form, "cmsNotifyIcon_Opening", Nothing, New CancelEventArgs)
         Assert.Equal({False, True}, {Form.PrivateListToolStripMenuItem.Enabled, Form.SharedListToolStripMenuItem.Enabled})
         App.MySettings.Default.Reset()
+    End Sub
+
+    ''' <summary>Help Topics opens the help file that the build puts beside the program, through the shell.</summary>
+    <Fact>
+    Public Sub HelpTopicsOpensTheBuiltHelpFile()
+        Dim TestHost As String() = Environment.GetCommandLineArgs()
+        Dim Program As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AutoTextMe.exe")
+        Launcher.Launcher.CommandLine(Program)
+        Using Shell As New XdgOpenRecorder, Boxes As New MessageBoxCatcher
+            App.MyProject.Forms.frmMain.HelpTopicsToolStripMenuItem.PerformClick()
+            Assert.Empty(Boxes.Texts)
+            Dim HelpFile As String = Shell.WaitFor(1).Single()
+            Assert.Equal(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AutoTextMeHelpTopics.chm"), HelpFile)
+            Assert.True(File.Exists(HelpFile))
+        End Using
+        Launcher.Launcher.CommandLine(TestHost)
     End Sub
 
     ''' <summary>Reads a private field, or runs a private method with the arguments given.</summary>

@@ -52,13 +52,7 @@ Public Class SharePointTests
     ''' <summary>Both open the list page through the shell, which the launcher hands to xdg-open (here a script that notes it).</summary>
     <Fact>
     Public Sub GoToListAndTrayEditSharedListOpenTheListPageThroughXdgOpen()
-        Using Folder As New ListFolder, Run As New RunKeyKept
-            Dim Opened As String = Path.Combine(Folder.Path, "opened.txt")
-            File.WriteAllText(Path.Combine(Folder.Path, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & Opened & """" & vbLf)
-            Process.Start("chmod", "+x """ & Path.Combine(Folder.Path, "xdg-open") & """").WaitForExit()
-            Dim OldPath As String = Environment.GetEnvironmentVariable("PATH")
-            Environment.SetEnvironmentVariable("PATH", Folder.Path & ":" & OldPath)
-            Launcher.Launcher.OpenThroughXdgOpen()
+        Using Shell As New XdgOpenRecorder, Run As New RunKeyKept
             Try
                 Dim Form = AutoTextMe.My.MyProject.Forms.frmPreferences
                 Form.Show()
@@ -71,13 +65,8 @@ Public Class SharePointTests
                 AutoTextMe.My.MySettings.Default.SharedSharepoint = True
                 AutoTextMe.My.MySettings.Default.SharedSharepointLocation = "http://127.0.0.1:1/sites/other"
                 AutoTextMe.My.MyProject.Forms.frmMain.SharedListToolStripMenuItem.PerformClick()
-                Dim Deadline As Date = Now.AddSeconds(10)
-                While (Not File.Exists(Opened) OrElse File.ReadAllLines(Opened).Length < 2) AndAlso Now < Deadline
-                    Threading.Thread.Sleep(50)
-                End While
-                Assert.Equal({"http://127.0.0.1:1/sites/other/Lists/AutoTextMe/AllItems.aspx", "http://127.0.0.1:1/sites/team/Lists/AutoTextMe/AllItems.aspx"}, File.ReadAllLines(Opened).OrderBy(Function(Line) Line))
+                Assert.Equal({"http://127.0.0.1:1/sites/other/Lists/AutoTextMe/AllItems.aspx", "http://127.0.0.1:1/sites/team/Lists/AutoTextMe/AllItems.aspx"}, Shell.WaitFor(2))
             Finally
-                Environment.SetEnvironmentVariable("PATH", OldPath)
                 AutoTextMe.My.MySettings.Default.Reset()
             End Try
         End Using

@@ -84,3 +84,36 @@ Friend Module StandIns
         Return Server
     End Function
 End Module
+
+''' <summary>
+''' Applies the launcher's patch that hands the shell's documents and web addresses to xdg-open,
+''' and puts first on PATH an xdg-open that notes each one it is given; PATH is restored on Dispose.
+''' </summary>
+Friend Class XdgOpenRecorder
+    Implements IDisposable
+
+    Private ReadOnly Folder As New ListFolder
+    Private ReadOnly Opened As String = Path.Combine(Folder.Path, "opened.txt")
+    Private ReadOnly OldPath As String = Environment.GetEnvironmentVariable("PATH")
+
+    Public Sub New()
+        File.WriteAllText(Path.Combine(Folder.Path, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & Opened & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(Folder.Path, "xdg-open") & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Folder.Path & ":" & OldPath)
+        Launcher.Launcher.OpenThroughXdgOpen()
+    End Sub
+
+    ''' <summary>Waits up to ten seconds for that many opened documents or addresses and returns them sorted.</summary>
+    Public Function WaitFor(ByVal Count As Integer) As String()
+        Dim Deadline As Date = Now.AddSeconds(10)
+        While (Not File.Exists(Opened) OrElse File.ReadAllLines(Opened).Length < Count) AndAlso Now < Deadline
+            Threading.Thread.Sleep(50)
+        End While
+        Return File.ReadAllLines(Opened).OrderBy(Function(Line) Line).ToArray()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("PATH", OldPath)
+        Folder.Dispose()
+    End Sub
+End Class
