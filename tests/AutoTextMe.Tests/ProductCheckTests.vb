@@ -2,8 +2,8 @@ Imports Microsoft.Win32
 Imports System.Reflection
 
 ''' <summary>
-''' Jobs 2 and 3: the product check reads the stored key and the trial value through
-''' ProductCheckCommonFunctions, against the licence stand-in.
+''' Jobs 2, 3 and 4: the product check reads the stored key and the trial value through
+''' ProductCheckCommonFunctions, and the update check asks, against the licence stand-in.
 ''' </summary>
 Public Class ProductCheckTests
 
@@ -70,11 +70,21 @@ Public Class ProductCheckTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>Job 4: the update check that UpdateTimer and Preferences' Check for Update make.</summary>
+    <Fact>
+    Public Sub UpdateIsFoundOnlyWhenTheServerHasANewerVersion()
+        For Each Case_ In {New With {.Newest = "9.0", .Update = True}, New With {.Newest = ProgramVersion, .Update = False}}
+            Using Server As New LicenceStandIn(Case_.Newest), Form As New ProductCheckForm
+                Assert.Equal(Case_.Update, Form.CheckForUpdate())
+            End Using
+        Next
+    End Sub
 End Class
 
 ''' <summary>
-''' Runs stubs/LicenceServer on a free 127.0.0.1 port and points the Activation service setting at
-''' it until Dispose.
+''' Runs stubs/LicenceServer on a free 127.0.0.1 port, with the newest version given, and points the
+''' Activation service setting at it until Dispose.
 ''' </summary>
 Friend Class LicenceStandIn
     Implements IDisposable
@@ -82,9 +92,9 @@ Friend Class LicenceStandIn
     Private ReadOnly Server As Process
     Private ReadOnly OldUrl As String = Global.AutoTextMe.My.MySettings.Default.AutoTextMe_Activation_services
 
-    Public Sub New()
+    Public Sub New(Optional ByVal NewestVersion As String = "1.0")
         Dim Port As Integer
-        Server = StandIns.StartServer("LicenceServer", Port, "1.0")
+        Server = StandIns.StartServer("LicenceServer", Port, NewestVersion)
         Global.AutoTextMe.My.MySettings.Default("AutoTextMe_Activation_services") = "http://127.0.0.1:" & Port & "/services.asmx"
     End Sub
 
