@@ -18,7 +18,8 @@ Namespace My
         ''' <summary>
         ''' CustomSharepointCredentials is stored as XML with an empty SecurePassword after its Password;
         ''' reading it back sets SecurePassword last, which clears the password, so it is set again
-        ''' from the stored Password.
+        ''' from the stored Password. The stored XML is taken first: once the value has been read, it
+        ''' serializes anew, without the password.
         ''' </summary>
         Private Sub MySettings_SettingsLoaded(ByVal sender As Object, ByVal e As System.Configuration.SettingsLoadedEventArgs) Handles MyBase.SettingsLoaded
             Dim Stored As String = TryCast(Me.PropertyValues("CustomSharepointCredentials").SerializedValue, String)
