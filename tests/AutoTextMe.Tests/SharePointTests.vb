@@ -29,7 +29,7 @@ Public Class SharePointTests
         End Using
     End Sub
 
-    ''' <summary>Job 11: the next start (a reload of the settings) reads back the credentials that OK stored.</summary>
+    ''' <summary>Job 11: the next start (a reload of the settings) reads back the credentials that OK stored, with the password not in clear text.</summary>
     <Fact>
     Public Sub CredentialsOkStoresCustomCredentialsThatReadBackAfterAReload()
         Dim Form = AutoTextMe.My.MyProject.Forms.frmCredentials
@@ -40,6 +40,9 @@ Public Class SharePointTests
         Form.txtPassword.Text = "secret"
         Form.cmdOK.PerformClick()
         Try
+            Dim Stores As String() = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories).Select(AddressOf File.ReadAllText).Where(Function(Text) Text.Contains("CustomSharepointCredentials")).ToArray()
+            Assert.NotEmpty(Stores)
+            Assert.DoesNotContain(Stores, Function(Text) Text.Contains("secret"))
             AutoTextMe.My.MySettings.Default.Reload()
             Dim Stored As Net.NetworkCredential = AutoTextMe.My.MySettings.Default.CustomSharepointCredentials
             Assert.Equal({"TEAM", "ann", "secret"}, {Stored.Domain, Stored.UserName, Stored.Password})
