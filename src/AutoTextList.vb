@@ -46,6 +46,7 @@ Module AutoTextList
     ''' second fills it.
     ''' </summary>
     Private Function AddFromAutoTextMeList(ByVal MyListPath As String)
+        Dim SizeReader As Xml.XmlTextReader = Nothing, MyReader As Xml.XmlTextReader = Nothing
         Try
             If System.IO.File.Exists(MyListPath) = False Then
                 MsgBox("The location of your AutoTextMe list couldn't be found.  ", MsgBoxStyle.Critical, "Error")
@@ -53,7 +54,7 @@ Module AutoTextList
             End If
             'get size of the xml
             Dim MatrixSize As Integer = 0
-            Dim SizeReader As New Xml.XmlTextReader(MyListPath)
+            SizeReader = New Xml.XmlTextReader(MyListPath)
             ' With no resolver, the reader will not fetch external DTDs or entities referenced by
             ' the file.
             SizeReader.XmlResolver = Nothing
@@ -79,7 +80,7 @@ Module AutoTextList
             ' rows.
             Dim MatrixToAdd(MatrixSize - 1, 2) As String
 
-            Dim MyReader As New Xml.XmlTextReader(MyListPath)
+            MyReader = New Xml.XmlTextReader(MyListPath)
             MyReader.XmlResolver = Nothing
             MyReader.WhitespaceHandling = Xml.WhitespaceHandling.None
             MyReader.Read() 'skip past the ?xml
@@ -98,6 +99,8 @@ Module AutoTextList
             TheAutoTextList = CommonFunctions.MergeLists(TheAutoTextList, MatrixToAdd)
             Return True
         Catch
+            If SizeReader IsNot Nothing Then SizeReader.Close()
+            If MyReader IsNot Nothing Then MyReader.Close()
             MsgBox("An error occured while loading your AutoTextMe list.  ", MsgBoxStyle.Critical, "Error")
             CommonFunctions.CloseLoading()
             Return False
@@ -170,12 +173,13 @@ Module AutoTextList
     ''' Code_Text and Code_Group.
     ''' </summary>
     Private Function AutoTextMatrixFromOldListFile(ByVal OldListPath As String)
+        Dim Connection As OleDbConnection = Nothing, Reader As OleDbDataReader = Nothing
         Try
             Dim ConnectionString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & OldListPath)
-            Dim Connection As New OleDbConnection(ConnectionString)
+            Connection = New OleDbConnection(ConnectionString)
             Connection.Open()
             Dim Command As New OleDbCommand("SELECT Code, CodeText, CodeGroup FROM AutoTextMe", Connection)
-            Dim Reader As OleDbDataReader = Command.ExecuteReader
+            Reader = Command.ExecuteReader
 
             ' A data reader is forward-only, so rows are counted in one pass and the command is
             ' run again to fill the array.
@@ -203,6 +207,8 @@ Module AutoTextList
             Connection.Close()
             Return MyAutoTextArray
         Catch
+            If Reader IsNot Nothing Then Reader.Close()
+            If Connection IsNot Nothing Then Connection.Close()
             ' Returning Nothing tells OldListToNewList to report failure.
             Return Nothing
         End Try
@@ -212,9 +218,10 @@ Module AutoTextList
     ''' ignored there because whitespace handling is None.
     ''' </summary>
     Private Function CreateNewListFileFromAutoTextMatrix(ByVal NewListPath As String, ByVal AutoTextMatrix(,) As String)
+        Dim Writer As System.IO.StreamWriter = Nothing
         Try
             ' StreamWriter creates the file or overwrites an existing one.
-            Dim Writer As New System.IO.StreamWriter(NewListPath)
+            Writer = New System.IO.StreamWriter(NewListPath)
             Writer.WriteLine("<?xml version=" & Chr(34) & "1.0" & Chr(34) & "?>")
             Writer.WriteLine("<AutoTextMe_List>")
             Dim i As Integer = 0
@@ -230,6 +237,7 @@ Module AutoTextList
             Writer.Close()
             Return True
         Catch
+            If Writer IsNot Nothing Then Writer.Close()
             Return False
         End Try
     End Function

@@ -36,6 +36,8 @@ Module CaretPosition
     Private Declare Function GetCaretPos Lib "user32" (ByRef lpPoint As Point) As Integer
     'Gets window thread id
     Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
+    'Turns a point in a window's client area into screen coordinates
+    Private Declare Function ClientToScreen Lib "user32" (ByVal hWnd As IntPtr, ByRef lpPoint As Point) As Integer
     'Gets the window rectangle
     Private Declare Function GetWindowRect Lib "user32" (ByVal hwnd As IntPtr, ByRef lpRect As RECT) As Integer
 
@@ -57,16 +59,20 @@ Module CaretPosition
         If GetGuiThreadInfo(CaretWindowThreadId, ThreadInfo) Then
             Dim WindowRect As New RECT
             If GetWindowRect(ThreadInfo.hwndcaret, WindowRect) Then
-                TotaalOffsetX += WindowRect.Left
-                TotaalOffsetY += WindowRect.Top
+                Dim ClientOrigin As Point 'the top-left corner of the caret window's client area
+                ClientToScreen(ThreadInfo.hwndcaret, ClientOrigin)
+                TotaalOffsetX += ClientOrigin.X
+                TotaalOffsetY += ClientOrigin.Y
                 ' GetCaretPos only reports the caret of the calling thread's input queue, so this
                 ' thread is attached to the caret window's thread first.
                 If AttachThreadInput(GetCurrentThreadId, CaretWindowThreadId, True) Then 'attached my code to caret thread id
                     Dim ptCaret As Point
-                    If GetCaretPos(ptCaret) Then
-                        ' The caret position is relative to the caret window, so the window's
-                        ' top-left corner is added. For example, a window at (100, 200) with the
-                        ' caret at (15, 30) gives (115, 230).
+                    Dim GotCaret As Boolean = GetCaretPos(ptCaret)
+                    AttachThreadInput(GetCurrentThreadId, CaretWindowThreadId, False) 'detached again
+                    If GotCaret Then
+                        ' The caret position is relative to the caret window's client area, so
+                        ' its top-left corner is added. For example, a client area at (100, 200)
+                        ' with the caret at (15, 30) gives (115, 230).
                         TotaalOffsetX += ptCaret.X
                         TotaalOffsetY += ptCaret.Y
                         Dim CaretScreenPosiotion As New Point(TotaalOffsetX, TotaalOffsetY)

@@ -52,9 +52,10 @@ Module CommonFunctions
             Dim i As Integer = 0
             While i < CodeMinusCodeNote.Length
                 ' Focus is forced back onto the target window before each backspace so that every
-                ' keystroke reaches it. One backspace is sent per character of the code.
+                ' keystroke reaches it. One backspace is sent per character of the code. When the
+                ' window is closed or may not take the focus, nothing more is sent.
                 While GetForegroundWindow <> MyHandle
-                    SetForegroundWindow(MyHandle)
+                    If SetForegroundWindow(MyHandle) = 0 Then Return False
                 End While
                 ReliableSendKeys.MySendKey(&H8, -1) 'delete the Code
                 i = i + 1

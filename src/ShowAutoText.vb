@@ -216,6 +216,7 @@ End Function
 ''' placed at once. Any other value leaves the form where it is.
 ''' </summary>
 Private Sub SlideFade()
+    If SlideFadeTimer IsNot Nothing Then SlideFadeTimer.Dispose() 'stops a slide that still runs
     If My.Settings.SlideFade = "Up" Then
         SlideFadeTimer = New Timer
         AddHandler SlideFadeTimer.Tick, AddressOf SlideFadeTimer_Event

@@ -19,13 +19,14 @@ Public Class frmEditList
     End Sub
 
     Public Function LoadAutoTextMeList(ByVal AutoTextMeListPath As String)
+        Dim MyList As XmlTextReader = Nothing
         Try
             LoadedTime = Now
             TheListLocation = AutoTextMeListPath
             ' The grid is cleared so a reload replaces the rows instead of appending to them.
             DataGridView.Rows.Clear()
 
-            Dim MyList As New XmlTextReader(AutoTextMeListPath)
+            MyList = New XmlTextReader(AutoTextMeListPath)
 
             'Don't resolve external resources referenced by the list
             MyList.XmlResolver = Nothing
@@ -59,7 +60,7 @@ Public Class frmEditList
                 MyCell = New DataGridViewTextBoxCell
                 ' The elements must appear in the order Code, Code_Text, Code_Group. A different
                 ' name makes ReadElementString throw, which ends in the error message and returns
-                ' False with the grid only partly filled.
+                ' False with the grid only partly filled, which no save writes.
                 MyCell.Value = MyList.ReadElementString("Code")
 
                 MyRow.Cells.Add(MyCell)
@@ -84,6 +85,8 @@ Public Class frmEditList
             Return True
 
         Catch
+            If MyList IsNot Nothing Then MyList.Close()
+            LoadedTime = Date.MinValue 'every save now finds the list changed since it was loaded
             MsgBox("An error occured while loading your AutoTextMe list.  ", MsgBoxStyle.Critical, "Error")
             Return False
         End Try
@@ -107,7 +110,8 @@ Public Class frmEditList
             End If
 
             ' LoadedTime is set on every load, so any write to the file after this window last
-            ' loaded it cancels the save. The reload drops the unsaved grid edits.
+            ' loaded it cancels the save, as does a load that failed. The reload drops the unsaved
+            ' grid edits.
             If LoadedTime < CDate(GetFileModifiedDate(TheListLocation)) Then
                 MsgBox("Your AutoTextMe list has been modified since you last opened it for editing.  " + vbNewLine + vbNewLine + "Your action will be cancelled and the list will be reloaded.  ", MsgBoxStyle.Exclamation, "Warning")
                 LoadAutoTextMeList(TheListLocation)
@@ -140,8 +144,9 @@ Public Class frmEditList
     End Function
 
     Private Function CreateTempListFile(ByVal TempFilePath As String)
+        Dim NewList As StreamWriter = Nothing
         Try
-            Dim NewList As New StreamWriter(TempFilePath)
+            NewList = New StreamWriter(TempFilePath)
             NewList.WriteLine("<?xml version=" + """1.0""" + "?>")
             NewList.WriteLine("<AutoTextMe_List>")
 
@@ -160,6 +165,10 @@ Public Class frmEditList
 
             Return True
         Catch
+            If NewList IsNot Nothing Then
+                NewList.Close()
+                File.Delete(TempFilePath) 'or it would lock every later save
+            End If
             MsgBox("Error creating temp list file.")
             Return False
         End Try

@@ -196,11 +196,13 @@ Public Class frmPreferences
     ''' "Full_Blue", at the slider's opacity.
     ''' </summary>
     Private Sub tmrNotifyPreview_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrNotifyPreview.Tick
+        Dim OldImage As Image = picCurrent.BackgroundImage
         If radPreview.Checked = True Then
             picCurrent.BackgroundImage = SetImageOpacity(My.Resources.ResourceManager.GetObject("Preview_" & cmbNotifyColor.SelectedItem), trkNotifyOpacity.Value * 0.01)
         ElseIf radFull.Checked = True Then
             picCurrent.BackgroundImage = SetImageOpacity(My.Resources.ResourceManager.GetObject("Full_" & cmbNotifyColor.SelectedItem), trkNotifyOpacity.Value * 0.01)
         End If
+        If OldImage IsNot Nothing AndAlso OldImage IsNot picCurrent.BackgroundImage Then OldImage.Dispose() 'the preview it replaced
     End Sub
 
     ''' <summary>
@@ -229,6 +231,7 @@ Public Class frmPreferences
         g.DrawImage(MyImage, New Rectangle(0, 0, bm.Width, bm.Height), 0, 0, bm.Width, bm.Height, GraphicsUnit.Pixel, iaAttributes)
 
         g.Dispose()
+        iaAttributes.Dispose()
         Return bm
     End Function
 
@@ -269,6 +272,7 @@ Public Class frmPreferences
             grpSharedAutoTextMe.Top = grpSharedAutoTextMe.Top + 10
         Else
             DnTimer.Enabled = False
+            DnTimer.Dispose()
             grpSharedAutoTextMe.Top = SharedGroupLocation.Y
             grpSharedSharepoint.Visible = False
             radSharepoint.Enabled = True
@@ -294,6 +298,7 @@ Public Class frmPreferences
             grpSharedSharepoint.Top = grpSharedSharepoint.Top - 10
         Else
             UpTimer.Enabled = False
+            UpTimer.Dispose()
             grpSharedSharepoint.Top = SharedGroupLocation.Y
             grpSharedAutoTextMe.Visible = False
             radAutoTextMe.Enabled = True

@@ -2,7 +2,8 @@
  * "user32.dll" and, through the link libkernel32.so, "kernel32"): one foreground window with a
  * rectangle, a text and a caret at the text's end; the low-level keyboard hook that was set; the
  * state of the keys that were delivered. Only the functions that AutoTextMe declares, plus the
- * StandIn_ functions through which the launcher (and tests) type keys and read the text. */
+ * StandIn_ functions through which the launcher (and tests) type keys and read the text, and
+ * tests close the window and see whether input is still attached to its thread. */
 #include <stdint.h>
 #include <unistd.h>
 #include <sys/syscall.h>
@@ -25,6 +26,7 @@ static uint16_t text[65536];
 static int length;
 static struct { int vk, up, flags; } queue[256];  /* keys sent by the program, not yet delivered */
 static int queued;
+static int attached, closed;                /* this thread's input attached to the window's; the window closed */
 
 /* The caret's place in the window: 8 px a character, 16 px a line. */
 static POINT caret(void) {
@@ -71,6 +73,9 @@ void StandIn_Type(int c) {
 void StandIn_SetPaste(void (*fn)(void)) { paste = fn; }
 void StandIn_Paste(const uint16_t *s) { for (; *s; s++) if (*s != '\r') put(*s); }
 const uint16_t *StandIn_Text(void) { text[length] = 0; return text; }
+int StandIn_Attached(void) { return attached; }
+/* The window closes (1) or is back (0): the desktop has the foreground meanwhile. */
+void StandIn_Close(int c) { closed = c; foreground = c ? 0x10 : WINDOW; }
 
 intptr_t SetWindowsHookExA(int id, HOOKPROC fn, intptr_t module, int thread) { return id == 13 ? (hook = fn, 1) : 0; }
 int UnhookWindowsHookEx(intptr_t h) { hook = 0; return 1; }
@@ -81,9 +86,10 @@ void keybd_event(unsigned char vk, unsigned char scan, unsigned flags, uintptr_t
     if (queued < 256) { queue[queued].vk = vk; queue[queued].up = flags & 2; queue[queued++].flags = 0x10; }
 }
 intptr_t GetForegroundWindow(void) { return foreground; }
-int SetForegroundWindow(intptr_t h) { foreground = h; return 1; }
+int SetForegroundWindow(intptr_t h) { if (closed && h == WINDOW) return 0; foreground = h; return 1; }
 intptr_t GetDesktopWindow(void) { return 0x10; }
 int GetWindowRect(intptr_t h, RECT *r) { if (h != WINDOW) return 0; *r = window; return 1; }
+int ClientToScreen(intptr_t h, POINT *p) { if (h != WINDOW) return 0; p->x += window.left; p->y += window.top; return 1; }
 int GetWindowPlacement(intptr_t h, WINDOWPLACEMENT *p) { if (h != WINDOW) return 0; p->show = 1; p->normal = window; return 1; }
 int GetSystemMetrics(int index) { return index == 32 ? 4 : 0; }
 int SetWindowPos(intptr_t h, intptr_t after, int x, int y, int cx, int cy, int flags) { return 1; }
@@ -96,6 +102,6 @@ int GetGUIThreadInfo(unsigned thread, GUITHREADINFO *info) {
     info->rccaret = (RECT){p.x, p.y, p.x + 1, p.y + 16};
     return 1;
 }
-int AttachThreadInput(unsigned from, unsigned to, int attach) { return to == THREAD; }
+int AttachThreadInput(unsigned from, unsigned to, int attach) { return to == THREAD && (attached = attach, 1); }
 int GetCaretPos(POINT *p) { *p = caret(); return 1; }
 int GetCurrentThreadId(void) { return (int)syscall(SYS_gettid); }

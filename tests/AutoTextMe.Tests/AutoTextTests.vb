@@ -11,6 +11,8 @@ Public Class AutoTextTests
     Private ReadOnly Folder As New ListFolder
     Private ReadOnly Popup As Global.AutoTextMe.frmMain = Global.AutoTextMe.My.MyProject.Forms.frmMain
     Private ReadOnly Settings As Global.AutoTextMe.My.MySettings = Global.AutoTextMe.My.MySettings.Default
+    Private Declare Function StandIn_Attached Lib "user32" () As Integer
+    Private Declare Sub StandIn_Close Lib "user32" (ByVal Closed As Integer)
 
     Public Sub New()
         AutoTextList.BuildAutoTextList(True, Folder.WriteList("private.atml", {"brb", "be right back"}, {"addr", "1 Main Street"}, {"addr", "PO Box 7"}), False, False, "", False, "", False)
@@ -24,6 +26,7 @@ Public Class AutoTextTests
         StandIn.TypeKeys("brb")
         Assert.True(ShowAutoText.IsAutoTextShown())
         Assert.Equal("be right back", Popup.lblSingleText.Text)
+        Assert.Equal(0, StandIn_Attached())
 
         StandIn.TypeKeys("{ENTER}")
         Assert.Equal(Before & "be right back", StandIn.ForegroundText())
@@ -68,6 +71,22 @@ Public Class AutoTextTests
         StandIn.TypeKeys(" BRB")
         Assert.Equal("BRB", LastWord.GetTheLastWord())
         Assert.True(ShowAutoText.IsAutoTextShown())
+    End Sub
+
+    ''' <summary>Deleting the code stops, and nothing is pasted, once the window closes and can't take the focus back.</summary>
+    <Fact>
+    Public Sub InsertionStopsWhenTheWindowClosesWhileTheCodeIsDeleted()
+        Dim Result As Object = Nothing
+        Dim Inserting As New Threading.Thread(Sub() Result = CommonFunctions.InsertAnAutoText({{New String("x"c, 10000000), "text"}}, True)) With {.IsBackground = True}
+        Inserting.Start()
+        Threading.Thread.Sleep(100)
+        StandIn_Close(1)
+        Try
+            Assert.True(Inserting.Join(5000))
+            Assert.False(Result)
+        Finally
+            StandIn_Close(0)
+        End Try
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -47,6 +47,23 @@ Public Class EditListTests
         App.MySettings.Default.Reset()
     End Sub
 
+    ''' <summary>A reload that stops at an entry in another order leaves the grid partly filled, which no save may write over the list.</summary>
+    <Fact>
+    Public Sub PartlyLoadedListIsNotSaved()
+        Using Folder As New ListFolder, Boxes As New MessageBoxCatcher
+            Dim List As String = EditList(Folder)
+            Dim Form = App.MyProject.Forms.frmEditList
+            Dim Broken As String = File.ReadAllText(Folder.WriteList("my.atml", {"brb", "be right back"}, {"sig", "Kind regards"})).Replace("<Code>sig</Code>", "<Code_Group /><Code>sig</Code>")
+            File.WriteAllText(List, Broken)
+            Assert.False(Form.LoadAutoTextMeList(List))
+            Form.CreateRow("addr", "1 Main Street")
+            Form.cmdSave.PerformClick()
+            Assert.Equal(Broken, File.ReadAllText(List))
+            Form.Close()
+        End Using
+        App.MySettings.Default.Reset()
+    End Sub
+
     <Fact>
     Public Sub ImportAddsTheCopiedRowsOrReportsAnInvalidClipboard()
         Using Folder As New ListFolder, Boxes As New MessageBoxCatcher

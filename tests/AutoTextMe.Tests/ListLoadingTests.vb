@@ -20,6 +20,25 @@ Public Class ListLoadingTests
         End Using
     End Sub
 
+    ''' <summary>An old .mdb list that can't be converted (here no Jet provider reads it) stays, and so does the setting.</summary>
+    <Fact>
+    Public Sub OldListsThatFailToConvertAreKept()
+        Using Folder As New ListFolder
+            Dim Settings = AutoTextMe.My.MySettings.Default
+            Settings.PrivateAutoTextMeLocation = Path.Combine(Folder.Path, "private.mdb")
+            Settings.SharedAutoTextMeLocation = Path.Combine(Folder.Path, "shared.mdb")
+            File.WriteAllText(Settings.PrivateAutoTextMeLocation, "")
+            File.WriteAllText(Settings.SharedAutoTextMeLocation, "")
+            Try
+                AutoTextList.ConvertAllOldLists()
+                Assert.True(File.Exists(Settings.PrivateAutoTextMeLocation) And File.Exists(Settings.SharedAutoTextMeLocation))
+                Assert.EndsWith("shared.mdb", Settings.SharedAutoTextMeLocation)
+            Finally
+                Settings.Reset()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MissingListFileIsReported()
         Using Folder As New ListFolder, Boxes As New MessageBoxCatcher
