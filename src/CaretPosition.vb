@@ -38,8 +38,6 @@ Module CaretPosition
     Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
     'Turns a point in a window's client area into screen coordinates
     Private Declare Function ClientToScreen Lib "user32" (ByVal hWnd As IntPtr, ByRef lpPoint As Point) As Integer
-    'Gets the window rectangle
-    Private Declare Function GetWindowRect Lib "user32" (ByVal hwnd As IntPtr, ByRef lpRect As RECT) As Integer
 
     ''' <summary>
     ''' Returns the caret position in screen coordinates for the foreground window's thread. Every
@@ -57,10 +55,8 @@ Module CaretPosition
         ' GetGUIThreadInfo requires cbSize to be set to the structure size before the call.
         ThreadInfo.cbSize = System.Runtime.InteropServices.Marshal.SizeOf(ThreadInfo)
         If GetGuiThreadInfo(CaretWindowThreadId, ThreadInfo) Then
-            Dim WindowRect As New RECT
-            If GetWindowRect(ThreadInfo.hwndcaret, WindowRect) Then
-                Dim ClientOrigin As Point 'the top-left corner of the caret window's client area
-                ClientToScreen(ThreadInfo.hwndcaret, ClientOrigin)
+            Dim ClientOrigin As Point 'the top-left corner of the caret window's client area
+            If ClientToScreen(ThreadInfo.hwndcaret, ClientOrigin) Then
                 TotaalOffsetX += ClientOrigin.X
                 TotaalOffsetY += ClientOrigin.Y
                 ' GetCaretPos only reports the caret of the calling thread's input queue, so this
