@@ -274,7 +274,7 @@ Module AutoTextList
             ' No more than 5000 items are returned per load.
             Dim RowLimit As String = "5000"
             Dim Query As Xml.XmlElement = SharepointXml.CreateElement("Query")
-            Dim ViewFields As Xml.XmlElement = SharepoinTXml.CreateElement("ViewFields")
+            Dim ViewFields As Xml.XmlElement = SharepointXml.CreateElement("ViewFields")
             Dim QueryOptions As Xml.XmlElement = SharepointXml.CreateElement("QueryOptions")
             ViewFields.InnerXml = ("<FieldRef Name=" & Chr(34) & "Code" & Chr(34) & " /><FieldRef Name=" & Chr(34) & "Text" & Chr(34) & " />")
             QueryOptions.InnerXml = ("")

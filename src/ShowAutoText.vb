@@ -116,7 +116,7 @@ Private Sub ShowTheAutoText(ByVal MyList As String(,))
         If My.Settings.NotifyType = "Preview" Then
             ' In Preview mode the text is cut to 32 characters plus "...". A 40-character text
             ' shows its first 32.
-            If frmMain.lblSingleText.Text.Length > SM_CXSIZEFRAME Then frmMain.lblSingleText.Text = frmMain.lblSingleText.Text.Substring(0, SM_CXSIZEFRAME) & "..."
+            If frmMain.lblSingleText.Text.Length > 32 Then frmMain.lblSingleText.Text = frmMain.lblSingleText.Text.Substring(0, 32) & "..."
         End If
         Dim MyShownAutoText(0, 2) As String
         MyShownAutoText(0, 0) = MyList(0, 0)
@@ -139,7 +139,7 @@ Private Sub ShowTheAutoText(ByVal MyList As String(,))
         End If
         frmMain.lblMultipleText.Text = MyList(frmMain.lsbMultiple.SelectedIndex, 1)
         If My.Settings.NotifyType = "Preview" Then
-            If frmMain.lblMultipleText.Text.Length > SM_CXSIZEFRAME Then frmMain.lblMultipleText.Text = frmMain.lblMultipleText.Text.Substring(0, SM_CXSIZEFRAME) & "..."
+            If frmMain.lblMultipleText.Text.Length > 32 Then frmMain.lblMultipleText.Text = frmMain.lblMultipleText.Text.Substring(0, 32) & "..."
         End If
         Dim MyShownAutoText(0, 2) As String
         MyShownAutoText(0, 0) = MyList(frmMain.lsbMultiple.SelectedIndex, 0)
