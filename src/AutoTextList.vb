@@ -175,7 +175,7 @@ Module AutoTextList
     Private Function AutoTextMatrixFromOldListFile(ByVal OldListPath As String)
         Dim Connection As OleDbConnection = Nothing, Reader As OleDbDataReader = Nothing
         Try
-            Dim ConnectionString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & OldListPath)
+            Dim ConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & OldListPath
             Connection = New OleDbConnection(ConnectionString)
             Connection.Open()
             Dim Command As New OleDbCommand("SELECT Code, CodeText, CodeGroup FROM AutoTextMe", Connection)
@@ -276,8 +276,8 @@ Module AutoTextList
             Dim Query As Xml.XmlElement = SharepointXml.CreateElement("Query")
             Dim ViewFields As Xml.XmlElement = SharepointXml.CreateElement("ViewFields")
             Dim QueryOptions As Xml.XmlElement = SharepointXml.CreateElement("QueryOptions")
-            ViewFields.InnerXml = ("<FieldRef Name=" & Chr(34) & "Code" & Chr(34) & " /><FieldRef Name=" & Chr(34) & "Text" & Chr(34) & " />")
-            QueryOptions.InnerXml = ("")
+            ViewFields.InnerXml = "<FieldRef Name=" & Chr(34) & "Code" & Chr(34) & " /><FieldRef Name=" & Chr(34) & "Text" & Chr(34) & " />"
+            QueryOptions.InnerXml = ""
             Dim ListXml As Xml.XmlNode = SharepointReference.GetListItems(ListGUID, ViewGUID, Query, ViewFields, RowLimit, QueryOptions, Nothing)
             Dim MatrixSize As Integer = 0
             Dim ListXmlDoc As New Xml.XmlDataDocument

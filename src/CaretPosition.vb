@@ -71,8 +71,7 @@ Module CaretPosition
                         ' with the caret at (15, 30) gives (115, 230).
                         TotaalOffsetX += ptCaret.X
                         TotaalOffsetY += ptCaret.Y
-                        Dim CaretScreenPosiotion As New Point(TotaalOffsetX, TotaalOffsetY)
-                        Return CaretScreenPosiotion
+                        Return New Point(TotaalOffsetX, TotaalOffsetY)
                     Else
                         Return New Point(888888888, 888888888)
                     End If

@@ -14,8 +14,7 @@ Module CommonFunctions
         Dim fs As System.IO.FileStream = Nothing
         ' FileMode.Create truncates an existing file before the whole array is written.
         fs = System.IO.File.Open(SavePath, System.IO.FileMode.Create, System.IO.FileAccess.Write)
-        Dim OutPutBufferLength As Long = (Content.Length)
-        fs.Write(Content, 0, OutPutBufferLength)
+        fs.Write(Content, 0, Content.Length)
         fs.Flush()
         fs.Close()
     End Sub

@@ -191,12 +191,12 @@ Private Function GetWindowsRectangle(ByVal hwnd As IntPtr)
     Dim BorderThickness As Integer = 0
     Dim lpwndpl As New WindowPlacement()
     ' GetWindowPlacement requires Length to be set before the call.
-    lpwndpl.Length = CType(Marshal.SizeOf(lpwndpl), UInteger)
+    lpwndpl.Length = Marshal.SizeOf(lpwndpl)
     If GetWindowPlacement(hwnd, lpwndpl) Then
         ' ShowCmd 3 means maximized. A maximized window overhangs the screen by its sizing frame,
         ' so the frame is trimmed. With Left/Top -8, Right 1928, Bottom 1048 and a frame of 8,
         ' this gives X 0, Y 0, Width 1919 and Height 1039.
-        If lpwndpl.ShowCmd = 3UI Then BorderThickness = GetSystemMetrics(CInt(SM_CXSIZEFRAME))
+        If lpwndpl.ShowCmd = 3UI Then BorderThickness = GetSystemMetrics(SM_CXSIZEFRAME)
     End If
 
     Dim win32Rect As New Rect()
@@ -206,7 +206,6 @@ Private Function GetWindowsRectangle(ByVal hwnd As IntPtr)
         windowPosition.Y = win32Rect.Top + BorderThickness
         windowPosition.Width = win32Rect.Right - BorderThickness - windowPosition.X - 1
         windowPosition.Height = win32Rect.Bottom - BorderThickness - windowPosition.Y - 1
-    Else
     End If
     Return windowPosition
 End Function
