@@ -10,12 +10,12 @@ Public Class frmMain
 #End Region
 
 #Region "Properties"
-    Private BalloonTipType As String = "" 'used to determine which ballon tip was clicked
-    Private Disabled As Boolean = False 'used to determine if AutoTextMe has been manually disabled.
     ''' <summary>
     ''' Records which balloon is showing so a click can be routed. A newer balloon overwrites it,
     ''' and an empty value makes clicks do nothing.
     ''' </summary>
+    Private BalloonTipType As String = "" 'used to determine which ballon tip was clicked
+    Private Disabled As Boolean = False 'used to determine if AutoTextMe has been manually disabled.
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
         Get
             ' The window is a borderless popup with a drop shadow. TOPMOST keeps it above other
