@@ -202,14 +202,17 @@ Public Class TrayIconTests
         Dim TestHost As String() = Environment.GetCommandLineArgs()
         Dim Program As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AutoTextMe.exe")
         Launcher.Launcher.CommandLine(Program)
-        Using Shell As New XdgOpenRecorder, Boxes As New MessageBoxCatcher
-            App.MyProject.Forms.frmMain.HelpTopicsToolStripMenuItem.PerformClick()
-            Assert.Empty(Boxes.Texts)
-            Dim HelpFile As String = Shell.WaitFor(1).Single()
-            Assert.Equal(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AutoTextMeHelpTopics.chm"), HelpFile)
-            Assert.True(File.Exists(HelpFile))
-        End Using
-        Launcher.Launcher.CommandLine(TestHost)
+        Try
+            Using Shell As New XdgOpenRecorder, Boxes As New MessageBoxCatcher
+                App.MyProject.Forms.frmMain.HelpTopicsToolStripMenuItem.PerformClick()
+                Assert.Empty(Boxes.Texts)
+                Dim HelpFile As String = Shell.WaitFor(1).Single()
+                Assert.Equal(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AutoTextMeHelpTopics.chm"), HelpFile)
+                Assert.True(File.Exists(HelpFile))
+            End Using
+        Finally
+            Launcher.Launcher.CommandLine(TestHost) 'the test host's own command line again, also when an assertion fails
+        End Try
     End Sub
 
     ''' <summary>Reads a private field, or runs a private method with the arguments given.</summary>
